@@ -267,6 +267,13 @@ Public Class mFrmMT2622
     ''' from the parsed definitions, then shows it modally.
     ''' </summary>
     Private Sub FrmMT2622_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        ' Mono does not close a disabled form and raises Shown even after Close in Load, so when
+        ' the screen definition could not be read (message 90) the form is enabled and closed here.
+        If gudt項目Data(0).mstrMemo1 Is Nothing Then
+            Me.Enabled = True
+            Me.Close()
+            Exit Sub
+        End If
         'グラフ画面からのプリントOutイベント作成
         AddHandler gFrmグラフ.Frmプリント範囲_Out, AddressOf gFrmプリント範囲_Out
         AddHandler gFrmプリント範囲.Frmプリント範囲_Out, AddressOf gFrmプリント範囲_Out
@@ -293,7 +300,7 @@ Public Class mFrmMT2622
 
             .CntHP.mcntHP_Init()
             .CntHP.mcntHP_NAME(0) = gHeaderTitle
-            .CntHP.mcntHP_NAME(1) = gstrName
+            .CntHP.mcntHP_NAME(1) = gstrIni名称
             .CntHP.mcntHP_NAME(2) = gstrVER
             .CntHP.mcntHP_NAME(3) = "店舗番号:"
             .CntHP.mcntHP_NAME(4) = Format(gintIni店舗, "####0")
@@ -402,7 +409,8 @@ Public Class mFrmMT2622
 
             .ShowDialog()
             ' The range form is the working screen. When it closes, this host form closes and the
-            ' application ends.
+            ' application ends (enabled first: Mono does not close a disabled form).
+            Me.Enabled = True
             Me.Close()
         End With
     End Sub
@@ -1269,9 +1277,9 @@ Public Class mFrmMT2622
                     gFrmグラフ.CntFP.Refresh()
                 Case Is = 7
                     subScreenImage_Get()
-                    ' The print form opens only when subPDFFile_Out returns 0.
+                    ' The print form opens only when subPDFFile_Out returns 1, a chosen file name.
                     intPDFResult = subPDFFile_Out()
-                    If intPDFResult = 0 Then
+                    If intPDFResult = 1 Then
                         gintPrintType = C_MPDF
                         gFrmプリント.ShowDialog()
                         gFrmプリント = Nothing
@@ -1314,9 +1322,9 @@ Public Class mFrmMT2622
         ' gets printed or saved.
         SendKeys.SendWait("%{PRTSC}")
         Dim obj As IDataObject = Clipboard.GetDataObject
-        ' When the clipboard holds no bitmap, nothing is written and any earlier ScreenImage.bmp
-        ' is left as it was.
-        If obj.GetDataPresent(DataFormats.Bitmap) Then
+        ' When the clipboard holds no bitmap (or none at all, as on Mono), nothing is written and
+        ' any earlier ScreenImage.bmp is left as it was.
+        If obj IsNot Nothing AndAlso obj.GetDataPresent(DataFormats.Bitmap) Then
             Dim srcBitmap As Bitmap = obj.GetData(DataFormats.Bitmap)
             If gobjCommDB.gintSYS_TYPE = 0 Then
                 ' A relative path, so the file lands in the current working directory.
