@@ -180,9 +180,9 @@ Public Module TestSupport
         End If
     End Sub
 
-    '表示中の画面の数（メッセージボックスを除く）
+    '表示中のプログラムの画面の数（メッセージボックス・入力画面を除く）
     Private Function fnc画面数() As Integer
-        Return Application.OpenForms.Cast(Of Form).Count(Function(f) f.Visible AndAlso f.GetType().Name <> "MessageBoxForm")
+        Return Application.OpenForms.Cast(Of Form).Count(Function(f) f.Visible AndAlso f.GetType().Assembly Is GetType(mFrmMT2622).Assembly)
     End Function
 
     ''' <summary>
