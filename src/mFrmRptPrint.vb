@@ -8,11 +8,16 @@ Public Class mFrmRptPrint
     Private mimgScreen As Bitmap
 
     ''' <summary>
-    ''' 画面イメージを読み、表示はプレビューを出し、即時印字・ＰＤＦは出力して閉じる。
+    ''' 画面イメージを読み、ＰＤＦ・即時印字は出力して閉じ、表示はプレビューを出す。
     ''' </summary>
     Private Sub mFrmRptPrint_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If fncImage_Load() = False Then
             MsgBox("印刷する画面イメージがありません。", MsgBoxStyle.Exclamation, gstrPGMID)
+            Me.Close()
+            Exit Sub
+        End If
+        If gintPrintType = C_MPDF Then
+            subPDF_Write()
             Me.Close()
             Exit Sub
         End If
@@ -36,9 +41,6 @@ Public Class mFrmRptPrint
                 ppcPreview.Document = pdcPrint
             Case C_M即時印字
                 pdcPrint.Print()
-                Me.Close()
-            Case C_MPDF
-                subPDF_Write()
                 Me.Close()
         End Select
     End Sub

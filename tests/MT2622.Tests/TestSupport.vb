@@ -63,9 +63,10 @@ Public Module TestSupport
     ''' <summary>
     ''' 終了時に Nothing にされる共通オブジェクト・フォーム・ワークテーブルを作り直す。
     ''' </summary>
-    Public Sub sub共通初期化()
-        '起動フォルダへ出荷時の設定ファイルを置く（終了時の書き戻しを持ち越さない）
+    Public Sub sub共通初期化(Optional ByVal bln画面定義削除 As Boolean = True)
+        '起動フォルダへ出荷時の設定ファイルを置く（終了時の書き戻しを持ち越さない）。画面定義は既定値から
         IO.Directory.CreateDirectory(IO.Path.Combine(gstr起動PATH, "INI"))
+        If bln画面定義削除 Then IO.File.Delete(IO.Path.Combine(gstr起動PATH, "INI", "MT2622_店別予算グラフ.xml"))
         IO.File.Copy(IO.Path.Combine(gstr実行PATH, "INI", "初期設定.xml"), IO.Path.Combine(gstr起動PATH, "INI", "初期設定.xml"), True)
         gobjCommDB = New clsCommDB
         gobjTenpo = New clsTenpo
@@ -180,9 +181,9 @@ Public Module TestSupport
         End If
     End Sub
 
-    '表示中のプログラムの画面の数（メッセージボックス・入力画面を除く）
+    '表示中のプログラムの画面とファイル名指定画面の数（メッセージボックス・入力画面を除く）
     Private Function fnc画面数() As Integer
-        Return Application.OpenForms.Cast(Of Form).Count(Function(f) f.Visible AndAlso f.GetType().Assembly Is GetType(mFrmMT2622).Assembly)
+        Return Application.OpenForms.Cast(Of Form).Count(Function(f) f.Visible AndAlso (f.GetType().Assembly Is GetType(mFrmMT2622).Assembly OrElse f.GetType().Name = "DialogForm"))
     End Function
 
     ''' <summary>

@@ -10,7 +10,6 @@ Public Class 起動Tests
     Public Sub New()
         subDB初期化()
         sub共通初期化()
-        If IO.File.Exists(mstr定義) Then IO.File.Delete(mstr定義)
     End Sub
 
     <Fact>
@@ -62,7 +61,7 @@ Public Class 起動Tests
         Dim strXml As String = IO.File.ReadAllText(mstr定義, Shift_JIS)
         Assert.Contains("店 別 予 算 グ ラ フ", strXml)
 
-        sub共通初期化()
+        sub共通初期化(False)
         IO.File.WriteAllText(mstr定義, strXml.Replace("店 別 予 算 グ ラ フ", "予 算 対 比"), Shift_JIS)
         sub範囲画面で(
             Sub()
