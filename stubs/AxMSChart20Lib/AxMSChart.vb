@@ -103,13 +103,15 @@ Namespace AxMSChart20Lib
                 Next
             Next
             Dim intLabelW As Integer = 120
-            Dim sngRowH As Single = CSng(Height) / mintRowCount
+            '上端は画面側の見出し・ボタンの下になるため空ける
+            Dim intTop As Integer = 40
+            Dim sngRowH As Single = CSng(Height - intTop) / mintRowCount
             Dim sngBarH As Single = Math.Max(1.0F, (sngRowH - 4) / Math.Max(1, CInt(mintColumnCount)))
             Dim sngZero As Single = intLabelW + (Width - intLabelW - 80) / 2.0F
             Dim sngScale As Single = (Width - intLabelW - 80) / 2.0F / CSng(decMax)
-            g.DrawLine(Pens.Gray, sngZero, 0, sngZero, Height)
+            g.DrawLine(Pens.Gray, sngZero, intTop, sngZero, Height)
             For i As Integer = 1 To mintRowCount
-                Dim sngTop As Single = (i - 1) * sngRowH + 2
+                Dim sngTop As Single = intTop + (i - 1) * sngRowH + 2
                 g.DrawString(mobjDataGrid.RowLabel(i, 1), Font, Brushes.Black, 2, sngTop)
                 For j As Integer = 1 To mintColumnCount
                     Dim sngW As Single = CSng(fnc値(i, j)) * sngScale
