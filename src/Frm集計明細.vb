@@ -112,9 +112,10 @@ Public Class Frm集計明細
                     End If
                     Dim decDKEI As Decimal = reader.GetDecimal(1)
                     Dim decURKEI As Decimal = reader.GetDecimal(2)
-                    If gudtOutTable_1.Columns.Contains(strPrefix & "_DKEI") Then row(strPrefix & "_DKEI") = decDKEI
-                    If gudtOutTable_1.Columns.Contains(strPrefix & "_URKEI") Then row(strPrefix & "_URKEI") = decURKEI
-                    If gudtOutTable_1.Columns.Contains(strPrefix & "_SORI") Then row(strPrefix & "_SORI") = decURKEI - decDKEI
+                    '列は明細項目の指定どおりに作ってある
+                    If gPara明細(2).blnGetFlag Then row(strPrefix & "_DKEI") = decDKEI
+                    If gPara明細(4).blnGetFlag Then row(strPrefix & "_URKEI") = decURKEI
+                    If gPara明細(7).blnGetFlag Then row(strPrefix & "_SORI") = decURKEI - decDKEI
                 End While
             End Using
         End Using

@@ -66,7 +66,7 @@ Namespace AxMSChart20Lib
         End Property
 
         '数値としての値
-        Public Function fnc値(ByVal intRow As Integer, ByVal intCol As Integer) As Decimal
+        Private Function fnc値(ByVal intRow As Integer, ByVal intCol As Integer) As Decimal
             Dim decValue As Decimal = 0
             Decimal.TryParse(mstrData(intRow, intCol), decValue)
             Return decValue

@@ -29,11 +29,22 @@ Public Module TestSupport
         End Get
     End Property
 
+    'プログラムが使う画面定義ファイル
+    Public ReadOnly Property gstr画面定義 As String
+        Get
+            Return IO.Path.Combine(gstr起動PATH, "INI", "MT2622_店別予算グラフ.xml")
+        End Get
+    End Property
+
+    '出荷する設定の接続文字列（最初の SQL で読む）
+    Private mstr接続 As String
+
     ''' <summary>
     ''' SQL を実行する（値は @p0, @p1 … のパラメータ）。最初の列の値を返す。
     ''' </summary>
     Public Function fncSQL(ByVal strSQL As String, ByVal ParamArray objPara() As Object) As Object
-        Using cnn As New NpgsqlConnection(fnc設定().Xmlオラクル)
+        If mstr接続 Is Nothing Then mstr接続 = fnc共通処理().Xml初期設定.Xmlオラクル
+        Using cnn As New NpgsqlConnection(mstr接続)
             cnn.Open()
             Using cmd As New NpgsqlCommand(strSQL, cnn)
                 For i As Integer = 0 To UBound(objPara)
@@ -44,11 +55,23 @@ Public Module TestSupport
         End Using
     End Function
 
-    Public Function fnc設定() As clsCommDB.XmlIniData
+    ''' <summary>
+    ''' 出荷する設定を読んだ共通処理オブジェクト。
+    ''' </summary>
+    Public Function fnc共通処理() As clsCommDB
         Dim obj As New clsCommDB
         obj.mstrPATH = gstr実行PATH
-        obj.pfc共通開始(Nothing)
-        Return obj.Xml初期設定
+        Assert.True(obj.pfc共通開始(Nothing))
+        Return obj
+    End Function
+
+    ''' <summary>
+    ''' 出荷する設定でデータベースを開いた共通処理オブジェクト。
+    ''' </summary>
+    Public Function fnc接続済み() As clsCommDB
+        Dim obj As clsCommDB = fnc共通処理()
+        Assert.True(obj.pfcDBOpen())
+        Return obj
     End Function
 
     ''' <summary>
@@ -66,7 +89,7 @@ Public Module TestSupport
     Public Sub sub共通初期化(Optional ByVal bln画面定義削除 As Boolean = True)
         '起動フォルダへ出荷時の設定ファイルを置く（終了時の書き戻しを持ち越さない）。画面定義は既定値から
         IO.Directory.CreateDirectory(IO.Path.Combine(gstr起動PATH, "INI"))
-        If bln画面定義削除 Then IO.File.Delete(IO.Path.Combine(gstr起動PATH, "INI", "MT2622_店別予算グラフ.xml"))
+        If bln画面定義削除 Then IO.File.Delete(gstr画面定義)
         IO.File.Copy(IO.Path.Combine(gstr実行PATH, "INI", "初期設定.xml"), IO.Path.Combine(gstr起動PATH, "INI", "初期設定.xml"), True)
         gobjCommDB = New clsCommDB
         gobjTenpo = New clsTenpo

@@ -3,14 +3,6 @@
 '-------------------------------------------------------------------------------
 Public Class 共通処理Tests
 
-    Private Function fnc接続済み() As clsCommDB
-        Dim obj As New clsCommDB
-        obj.mstrPATH = gstr実行PATH
-        Assert.True(obj.pfc共通開始(Nothing))
-        Assert.True(obj.pfcDBOpen())
-        Return obj
-    End Function
-
     <Fact>
     Public Sub 設定ファイルが無ければ開始できない()
         Dim obj As New clsCommDB
@@ -20,9 +12,7 @@ Public Class 共通処理Tests
 
     <Fact>
     Public Sub 接続できないサーバーには接続しない()
-        Dim obj As New clsCommDB
-        obj.mstrPATH = gstr実行PATH
-        obj.pfc共通開始(Nothing)
+        Dim obj As clsCommDB = fnc共通処理()
         obj.Xml初期設定.Xmlオラクル = "Host=127.0.0.1;Port=1;Database=mt2622;Username=postgres;Timeout=3"
         Assert.False(obj.pfcDBOpen())
     End Sub

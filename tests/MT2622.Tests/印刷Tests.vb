@@ -58,7 +58,7 @@ Public Class 印刷Tests
             End Sub)
         subプログラム実行()
         Assert.Equal("事務所プリンター", strHeader)
-        Dim strXml As String = IO.File.ReadAllText(IO.Path.Combine(gstr起動PATH, "INI", "MT2622_店別予算グラフ.xml"), Text.Encoding.GetEncoding("Shift_JIS"))
+        Dim strXml As String = IO.File.ReadAllText(gstr画面定義, Text.Encoding.GetEncoding("Shift_JIS"))
         Assert.Contains("<Xmlプリンター>事務所プリンター</Xmlプリンター>", strXml)
 
         sub共通初期化(False)

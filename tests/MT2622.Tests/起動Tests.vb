@@ -4,7 +4,6 @@
 <Collection("画面")>
 Public Class 起動Tests
 
-    Private mstr定義 As String = IO.Path.Combine(gstr起動PATH, "INI", "MT2622_店別予算グラフ.xml")
     Private Shift_JIS As Text.Encoding = Text.Encoding.GetEncoding("Shift_JIS")
 
     Public Sub New()
@@ -58,11 +57,11 @@ Public Class 起動Tests
         Dim strTitle As String = ""
         sub範囲画面で(Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(1))
         subプログラム実行()
-        Dim strXml As String = IO.File.ReadAllText(mstr定義, Shift_JIS)
+        Dim strXml As String = IO.File.ReadAllText(gstr画面定義, Shift_JIS)
         Assert.Contains("店 別 予 算 グ ラ フ", strXml)
 
         sub共通初期化(False)
-        IO.File.WriteAllText(mstr定義, strXml.Replace("店 別 予 算 グ ラ フ", "予 算 対 比"), Shift_JIS)
+        IO.File.WriteAllText(gstr画面定義, strXml.Replace("店 別 予 算 グ ラ フ", "予 算 対 比"), Shift_JIS)
         sub範囲画面で(
             Sub()
                 strTitle = gFrmプリント範囲.Text
@@ -74,7 +73,7 @@ Public Class 起動Tests
 
     <Fact>
     Public Sub 読めない画面定義はメッセージ90で終わる()
-        IO.File.WriteAllText(mstr定義, "<XmlData><Xml名称>", Shift_JIS)
+        IO.File.WriteAllText(gstr画面定義, "<XmlData><Xml名称>", Shift_JIS)
         subプログラム実行()
         Assert.Equal({fncMSG(90)}, mlstMsg.ToArray())
     End Sub

@@ -4,10 +4,7 @@
 Public Class 集計明細Tests
 
     Private Function fnc集計(ByVal act条件 As Action(Of Frm集計明細)) As DataTable
-        Dim obj As New clsCommDB
-        obj.mstrPATH = gstr実行PATH
-        obj.pfc共通開始(Nothing)
-        obj.pfcDBOpen()
+        Dim obj As clsCommDB = fnc接続済み()
         gintIni会社 = C_会社
         Dim frm As New Frm集計明細
         With frm
