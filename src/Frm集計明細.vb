@@ -54,8 +54,9 @@ Public Class Frm集計明細
     Private Sub Frm集計明細_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         Me.Refresh()
         sub集計()
-        '閉じるのはメッセージで（Shown の中で閉じると Mono は次の ShowDialog で Shown を起こさない）
-        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
+        '閉じるのは Shown の後のメッセージで、Close ではなく DialogResult で（Shown の中で閉じると Mono は
+        '次の ShowDialog で Shown を起こさず、Close は窓の管理下で別の画面が作業中だと無視される）
+        Me.BeginInvoke(New MethodInvoker(Sub() Me.DialogResult = DialogResult.OK))
     End Sub
 
     Private Sub sub集計()

@@ -95,7 +95,8 @@ Namespace AxMSChart20Lib
             MyBase.OnPaint(e)
             If mintRowCount <= 0 Then Exit Sub
             Dim g As Graphics = e.Graphics
-            Dim colBar() As Color = {Color.SteelBlue, Color.IndianRed, Color.SeaGreen, Color.Goldenrod}
+            '列 1～3 は画面の凡例の色（予算・実績・予算対比）
+            Dim colBar() As Color = {Color.ForestGreen, Color.MediumBlue, Color.Red, Color.Goldenrod}
             Dim decMax As Decimal = 1
             For i As Integer = 1 To mintRowCount
                 For j As Integer = 1 To mintColumnCount
