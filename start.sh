@@ -18,4 +18,4 @@ if ! psql -h 127.0.0.1 -U postgres -d mt2622 -c "SELECT 1 FROM MSG LIMIT 1" >/de
 fi
 dotnet build src/MT2622.vbproj -v q -nologo >/dev/null
 cd src/bin/Debug/net48
-MONO_IOMAP=all exec mono MT2622.exe "$@"
+MONO_IOMAP=all MONO_WINFORMS_XIM_STYLE=disabled exec mono MT2622.exe "$@"

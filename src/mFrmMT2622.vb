@@ -1322,9 +1322,9 @@ Public Class mFrmMT2622
         ' gets printed or saved.
         SendKeys.SendWait("%{PRTSC}")
         Dim obj As IDataObject = Clipboard.GetDataObject
-        ' When the clipboard holds no bitmap (or none at all, as on Mono), nothing is written and
-        ' any earlier ScreenImage.bmp is left as it was.
-        If obj IsNot Nothing AndAlso obj.GetDataPresent(DataFormats.Bitmap) Then
+        ' When the clipboard holds no bitmap, nothing is written and any earlier ScreenImage.bmp
+        ' is left as it was.
+        If obj.GetDataPresent(DataFormats.Bitmap) Then
             Dim srcBitmap As Bitmap = obj.GetData(DataFormats.Bitmap)
             If gobjCommDB.gintSYS_TYPE = 0 Then
                 ' A relative path, so the file lands in the current working directory.

@@ -9,16 +9,17 @@ Public Class mFrmRptPrint
 
     ''' <summary>
     ''' 画面イメージを読み、ＰＤＦ・即時印字は出力して閉じ、表示はプレビューを出す。
+    ''' 閉じるのは DialogResult で（Mono は窓の管理下で別の画面が作業中だと Close を無視する）。
     ''' </summary>
     Private Sub mFrmRptPrint_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If fncImage_Load() = False Then
             MsgBox("印刷する画面イメージがありません。", MsgBoxStyle.Exclamation, gstrPGMID)
-            Me.Close()
+            Me.DialogResult = DialogResult.OK
             Exit Sub
         End If
         If gintPrintType = C_MPDF Then
             subPDF_Write()
-            Me.Close()
+            Me.DialogResult = DialogResult.OK
             Exit Sub
         End If
         With pdcPrint
@@ -41,8 +42,17 @@ Public Class mFrmRptPrint
                 ppcPreview.Document = pdcPrint
             Case C_M即時印字
                 pdcPrint.Print()
-                Me.Close()
+                Me.DialogResult = DialogResult.OK
         End Select
+    End Sub
+
+    ''' <summary>
+    ''' 隠れたら、閉じ終わった後でキー入力の先を下の画面へ戻す（Mono はすぐ閉じた画面から戻さない）。
+    ''' </summary>
+    Private Sub mFrmRptPrint_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        If Me.Visible Then Exit Sub
+        Dim frm As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f IsNot Me AndAlso f.Visible)
+        If frm IsNot Nothing Then frm.BeginInvoke(New MethodInvoker(Sub() frm.Focus()))
     End Sub
 
     ''' <summary>

@@ -13,12 +13,11 @@ Public Class 印刷Tests
     End Sub
 
     <Fact>
-    Public Sub F7は取消でメッセージ29を出し指定したファイルへ横１ページのＰＤＦを書く()
-        '画面イメージ（Mono では取り込めないので既知の画像を置く）
-        Using bmp As New Bitmap(400, 200)
-            Graphics.FromImage(bmp).Clear(Color.Red)
-            bmp.Save(IO.Path.Combine(Environment.CurrentDirectory, "ScreenImage.bmp"), Imaging.ImageFormat.Bmp)
-        End Using
+    Public Sub F7は取消でメッセージ29を出し指定したファイルへグラフ画面を取り込んだ横１ページのＰＤＦを書く()
+        '前の画面イメージは残さない（F7 が取り込んだものだけを書く）
+        IO.File.Delete(IO.Path.Combine(Environment.CurrentDirectory, "ScreenImage.bmp"))
+        Dim szグラフ As Size
+        Dim blnキー入力 As Boolean
         Dim strDir As String = IO.Path.Combine(IO.Path.GetTempPath(), "mt2622-pdf")
         If IO.Directory.Exists(strDir) Then IO.Directory.Delete(strDir, True)
         IO.Directory.CreateDirectory(strDir)
@@ -28,7 +27,12 @@ Public Class 印刷Tests
             Dim strName As String = strFile
             subグラフ画面で(Sub() gFrmグラフ.CntFP.cntFkey_Down_Chk(7))
             sub操作(Function() fncファイル画面() IsNot Nothing, Sub() subファイル名指定(strName))
-            subグラフ画面で(Sub() lst.Add(gFrmプリント範囲.CntFP.mcntFPstrMsg))
+            subグラフ画面で(
+                Sub()
+                    lst.Add(gFrmプリント範囲.CntFP.mcntFPstrMsg)
+                    szグラフ = gFrmグラフ.ClientSize
+                    blnキー入力 = gFrmグラフ.ContainsFocus
+                End Sub)
         Next
         subグラフ画面で(Sub() gFrmグラフ.CntFP.cntFkey_Down_Chk(1))
         sub範囲画面で(Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(1))
@@ -39,6 +43,12 @@ Public Class 印刷Tests
         Dim pdf As PdfSharp.Pdf.PdfDocument = PdfSharp.Pdf.IO.PdfReader.Open(IO.Path.Combine(strDir, "グラフ.PDF"), PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import)
         Assert.Equal(1, pdf.PageCount)
         Assert.True(pdf.Pages(0).Width.Point > pdf.Pages(0).Height.Point)
+        'ページの画像はグラフ画面を取り込んだもの
+        Dim xobj As PdfSharp.Pdf.PdfDictionary = pdf.Pages(0).Resources.Elements.GetDictionary("/XObject")
+        Dim img As PdfSharp.Pdf.PdfDictionary = CType(CType(xobj.Elements.Values.Single(), PdfSharp.Pdf.Advanced.PdfReference).Value, PdfSharp.Pdf.PdfDictionary)
+        Assert.Equal(szグラフ, New Size(img.Elements.GetInteger("/Width"), img.Elements.GetInteger("/Height")))
+        '書出しの後もキー入力はグラフ画面へ
+        Assert.True(blnキー入力)
     End Sub
 
     <Fact>
