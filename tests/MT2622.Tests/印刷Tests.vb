@@ -31,10 +31,13 @@ Public Class 印刷Tests
                 Sub()
                     lst.Add(gFrmプリント範囲.CntFP.mcntFPstrMsg)
                     szグラフ = gFrmグラフ.ClientSize
-                    blnキー入力 = gFrmグラフ.ContainsFocus
                 End Sub)
         Next
-        subグラフ画面で(Sub() gFrmグラフ.CntFP.cntFkey_Down_Chk(1))
+        subグラフ画面で(
+            Sub()
+                blnキー入力 = gFrmグラフ.ContainsFocus
+                gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
+            End Sub)
         sub範囲画面で(Sub() gFrmプリント範囲.CntFP.cntFkey_Down_Chk(1))
         subプログラム実行()
 
