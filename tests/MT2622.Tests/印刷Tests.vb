@@ -27,14 +27,11 @@ Public Class 印刷Tests
             Dim strName As String = strFile
             subグラフ画面で(Sub() gFrmグラフ.CntFP.cntFkey_Down_Chk(7))
             sub操作(Function() fncファイル画面() IsNot Nothing, Sub() subファイル名指定(strName))
-            subグラフ画面で(
-                Sub()
-                    lst.Add(gFrmプリント範囲.CntFP.mcntFPstrMsg)
-                    szグラフ = gFrmグラフ.ClientSize
-                End Sub)
+            subグラフ画面で(Sub() lst.Add(gFrmプリント範囲.CntFP.mcntFPstrMsg))
         Next
         subグラフ画面で(
             Sub()
+                szグラフ = gFrmグラフ.ClientSize
                 blnキー入力 = gFrmグラフ.ContainsFocus
                 gFrmグラフ.CntFP.cntFkey_Down_Chk(1)
             End Sub)
