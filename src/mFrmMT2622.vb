@@ -126,6 +126,11 @@ Public Class mFrmMT2622
         gobjSyohn = Nothing
         gobjKmf = Nothing
         gobjRegmf = Nothing
+        ' The forms are disposed, not only dropped: Mono's finalizer takes each owned message box off
+        ' its form and lays that form out again, after its fonts may already be gone.
+        gFrmグラフ.Dispose()
+        gFrm集計明細.Dispose()
+        gFrmプリント範囲.Dispose()
         gFrmMs_Get = Nothing
         gFrm集計明細 = Nothing
         gFrmプリント範囲 = Nothing

@@ -14,8 +14,10 @@ Public Class 範囲画面Tests
     <Fact>
     Public Sub 入力の誤りはメッセージ17で実行せず中止で初期値に戻り該当なしはメッセージ35()
         Dim lst As New List(Of String)
+        Dim frm範囲 As Form = Nothing
         sub範囲画面で(
             Sub()
+                frm範囲 = gFrmプリント範囲
                 With gFrmプリント範囲
                     .txt店舗From.Text = ""
                     .CntFP.cntFkey_Down_Chk(12)
@@ -47,6 +49,8 @@ Public Class 範囲画面Tests
         Dim strMsg17 As String = fncMSG(17)
         Assert.Equal({strMsg17, "0", strMsg17, strMsg17, strMsg17, "False"}, lst.ToArray())
         Assert.Equal({fncMSG(35)}, mlstMsg.ToArray())
+        '終了時に破棄され、メッセージボックスを持ったまま Mono のファイナライザーへ残さない
+        Assert.Empty(frm範囲.OwnedForms)
     End Sub
 
     <Fact>
