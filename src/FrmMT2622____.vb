@@ -16,8 +16,8 @@ Public Class FrmMT2622_グラフ
 
     ''' <summary>
     ''' mintStart and mintEND are zero-based row indexes shared by all four charts. Each paging
-    ''' handler rebuilds them from these values and its own mintX_Line_n, so switching tabs carries
-    ''' the last window over.
+    ''' handler and sort rebuilds them from these values and its own mintX_Line_n, so switching tabs
+    ''' carries the last window over.
     ''' </summary>
     Private mintStart As Integer
     Private mintEND As Integer
@@ -237,6 +237,7 @@ Public Class FrmMT2622_グラフ
 
         'TABに文字列を描画
         e.Graphics.DrawString(tabName, e.Font, textBrush, r, sf)
+        sf.Dispose()
     End Sub
 #End Region
 
@@ -389,8 +390,8 @@ Public Class FrmMT2622_グラフ
 
     End Sub
     ''' <summary>
-    ''' Rebuilds gdtb仕入 in the requested order. The current window is kept, so the same positions
-    ''' show the newly sorted stores.
+    ''' Rebuilds gdtb仕入 in the requested order. The current window's start is kept, so the same
+    ''' positions show the newly sorted stores.
     ''' </summary>
     Private Sub sub金額順_Sort(ByVal strSort As String)
         Dim dtTempView As System.Data.DataView = gdtb仕入.DefaultView
@@ -406,6 +407,14 @@ Public Class FrmMT2622_グラフ
         ' Code still holding the old table reference sees it empty.
         gdtb仕入.Clear()
         gdtb仕入 = dtTemp
+
+        ' The window may be another tab's, so it is fitted to this tab's page size and kept inside
+        ' the table, as the next-page button does.
+        mintEND = mintStart + mintX_Line_2 - 1
+        If mintEND > mintMax_Row - 1 Then
+            mintEND = mintMax_Row - 1
+        End If
+        mintStart = mintEND - mintX_Line_2 + 1
 
         dtTemp = Nothing
         dtTempView = Nothing
@@ -621,7 +630,7 @@ Public Class FrmMT2622_グラフ
 
     End Sub
     ''' <summary>
-    ''' Same clone, import and clear steps as the purchase sort, but it replaces gdtb売上.
+    ''' Same clone, import, clear and window steps as the purchase sort, but it replaces gdtb売上.
     ''' </summary>
     Private Sub sub数量順_Sort(ByVal strSort As String)
         Dim dtTempView As System.Data.DataView = gdtb売上.DefaultView
@@ -635,6 +644,12 @@ Public Class FrmMT2622_グラフ
         Next
         gdtb売上.Clear()
         gdtb売上 = dtTemp
+
+        mintEND = mintStart + mintX_Line_1 - 1
+        If mintEND > mintMax_Row - 1 Then
+            mintEND = mintMax_Row - 1
+        End If
+        mintStart = mintEND - mintX_Line_1 + 1
 
         dtTemp = Nothing
         dtTempView = Nothing
@@ -827,7 +842,7 @@ Public Class FrmMT2622_グラフ
 
     End Sub
     ''' <summary>
-    ''' Same clone, import and clear steps as the purchase sort, but it replaces gdtb粗利.
+    ''' Same clone, import, clear and window steps as the purchase sort, but it replaces gdtb粗利.
     ''' </summary>
     Private Sub sub粗利額順_Sort(ByVal strSort As String)
         Dim dtTempView As System.Data.DataView = gdtb粗利.DefaultView
@@ -841,6 +856,12 @@ Public Class FrmMT2622_グラフ
         Next
         gdtb粗利.Clear()
         gdtb粗利 = dtTemp
+
+        mintEND = mintStart + mintX_Line_3 - 1
+        If mintEND > mintMax_Row - 1 Then
+            mintEND = mintMax_Row - 1
+        End If
+        mintStart = mintEND - mintX_Line_3 + 1
 
         dtTemp = Nothing
         dtTempView = Nothing
@@ -1035,7 +1056,7 @@ Public Class FrmMT2622_グラフ
 
     End Sub
     ''' <summary>
-    ''' Same clone, import and clear steps as the purchase sort, but it replaces gdtb粗利率.
+    ''' Same clone, import, clear and window steps as the purchase sort, but it replaces gdtb粗利率.
     ''' </summary>
     Private Sub sub粗利率順_Sort(ByVal strSort As String)
         Dim dtTempView As System.Data.DataView = gdtb粗利率.DefaultView
@@ -1049,6 +1070,12 @@ Public Class FrmMT2622_グラフ
         Next
         gdtb粗利率.Clear()
         gdtb粗利率 = dtTemp
+
+        mintEND = mintStart + mintX_Line_4 - 1
+        If mintEND > mintMax_Row - 1 Then
+            mintEND = mintMax_Row - 1
+        End If
+        mintStart = mintEND - mintX_Line_4 + 1
 
         dtTemp = Nothing
         dtTempView = Nothing

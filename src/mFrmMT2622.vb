@@ -1006,15 +1006,24 @@ Public Class mFrmMT2622
         '更新処理
         Select Case intType
             Case 1
-                ' Totals accumulate, so several output rows for one store are summed.
+                ' Totals accumulate, so several output rows for one store are summed. The margin
+                ' rates are worked out again from the summed profit and sales, as for one row.
                 rowFind("URIAGE_Y") = CDec(rowFind("URIAGE_Y")) + gItemData.decUriage_Y
                 rowFind("SIIRE_Y") = CDec(rowFind("SIIRE_Y")) + gItemData.decSiire_Y
                 rowFind("ARARI_Y") = CDec(rowFind("ARARI_Y")) + gItemData.decArari_Y
-                rowFind("ARITU_Y") = CDec(rowFind("ARITU_Y")) + gItemData.decAritu_Y
+                If CDec(rowFind("URIAGE_Y")) = 0 Then
+                    rowFind("ARITU_Y") = 0
+                Else
+                    rowFind("ARITU_Y") = (CDec(rowFind("ARARI_Y")) / CDec(rowFind("URIAGE_Y"))) * 100
+                End If
                 rowFind("URIAGE") = CDec(rowFind("URIAGE")) + gItemData.decUriage
                 rowFind("SIIRE") = CDec(rowFind("SIIRE")) + gItemData.decSiire
                 rowFind("ARARI") = CDec(rowFind("ARARI")) + gItemData.decArari
-                rowFind("ARITU") = CDec(rowFind("ARITU")) + gItemData.decAritu
+                If CDec(rowFind("URIAGE")) = 0 Then
+                    rowFind("ARITU") = 0
+                Else
+                    rowFind("ARITU") = (CDec(rowFind("ARARI")) / CDec(rowFind("URIAGE"))) * 100
+                End If
             Case Else
         End Select
     End Sub
@@ -1229,7 +1238,7 @@ Public Class mFrmMT2622
     Private Sub gFrmプリント範囲_Out(ByVal e As Integer)
 
         ' A new print form is created on every event but shown only by the preview, print and PDF
-        ' branches.
+        ' branches, which dispose it once it closes.
         Dim gFrmプリント As New mFrmRptPrint
         Dim intPDFResult As Integer
         With gFrmプリント範囲
@@ -1244,6 +1253,7 @@ Public Class mFrmMT2622
                 Case Is = C_F設定
                     Dim frmD As New FrmMT2622_設定
                     frmD.ShowDialog()
+                    frmD.Dispose()
                     frmD = Nothing
                     .CntFP.cntsubFP_Disp(1)
 
@@ -1257,6 +1267,7 @@ Public Class mFrmMT2622
                     subScreenImage_Get()
                     gintPrintType = C_M表示
                     gFrmプリント.ShowDialog()
+                    gFrmプリント.Dispose()
                     gFrmプリント = Nothing
                 Case Is = 6
                     '即時印刷
@@ -1272,6 +1283,7 @@ Public Class mFrmMT2622
                     subScreenImage_Get()
                     gintPrintType = C_M即時印字
                     gFrmプリント.ShowDialog()
+                    gFrmプリント.Dispose()
                     gFrmプリント = Nothing
                     With gobjCommDB
                         If .FncGET_MSG(25, 25) = True Then
@@ -1287,6 +1299,7 @@ Public Class mFrmMT2622
                     If intPDFResult = 1 Then
                         gintPrintType = C_MPDF
                         gFrmプリント.ShowDialog()
+                        gFrmプリント.Dispose()
                         gFrmプリント = Nothing
                     Else
                     End If

@@ -102,6 +102,7 @@ Public Class グラフTests
     <Fact>
     Public Sub 表示件数で改ページし範囲外の件数は受け付けない()
         Dim lst As New List(Of String)
+        Dim str仕入 As String = ""
         subF12()
         subグラフ画面で(
             Sub()
@@ -113,6 +114,11 @@ Public Class グラフTests
                     lst.Add(fnc表示("MSChart1") & "|" & .btnF_1.Visible & .btnR_1.Visible)
                     .btnF_1.PerformClick()
                     lst.Add(fnc表示("MSChart1") & "|" & .btnF_1.Visible & .btnR_1.Visible)
+                    '売上で改ページした後、仕入の並べ替えは仕入の表示件数で全店を表示する
+                    .TabCon.SelectedTab = .TabPage2
+                    .btnSort1_2.PerformClick()
+                    str仕入 = fnc表示("MSChart2")
+                    .TabCon.SelectedTab = .TabPage1
                     .btnRR_1.PerformClick()
                     lst.Add(fnc表示("MSChart1"))
                     '店舗数を超える件数は最大数にする
@@ -131,6 +137,7 @@ Public Class グラフTests
 
         Assert.Equal("本店:1000,1200,20 駅前店:500,400,-20|TrueFalse", lst(0))
         Assert.Equal("駅前店:500,400,-20 郊外店:200,300,50|FalseTrue", lst(1))
+        Assert.Equal("本店:700,,-100 駅前店:350,,-100 郊外店:100,,-100", str仕入)
         Assert.Equal("本店:1000,1200,20 駅前店:500,400,-20", lst(2))
         Assert.Equal("本店:1000,1200,20 駅前店:500,400,-20 郊外店:200,300,50", lst(3))
         Assert.Equal("3", lst(4))
