@@ -51,8 +51,7 @@ Public Class mFrmMT2622
     '帳票項目名
     Private Const C_店舗 As Integer = 1
     ''' <summary>
-    ''' Item numbers are indices into gudt項目Data. Several of them are also reused as plain numbers
-    ''' when indexing field arrays and gPara基本 slots.
+    ''' Item numbers are indices into gudt項目Data.
     ''' </summary>
     Private Const C_年月 As Integer = 2
     Private Const C_日付 As Integer = 3
@@ -315,9 +314,8 @@ Public Class mFrmMT2622
             .CntHP.mcntHP_NAME(8) = Format(glngIni担当者, "####0")
 
             If Len(mXml画面定義.Xmlプリンター.Trim) > 0 Then
-                ' A non-blank printer name from the screen definition goes into header slot C_担当者
-                ' (11).
-                .CntHP.mcntHP_NAME(C_担当者) = mXml画面定義.Xmlプリンター
+                ' A non-blank printer name from the screen definition goes into header slot 11.
+                .CntHP.mcntHP_NAME(11) = mXml画面定義.Xmlプリンター
             End If
 
             .CntHP.mcntHP_Disp()
@@ -675,14 +673,14 @@ Public Class mFrmMT2622
             .mstrHeaderNm7 = strData(7)
             .mstrHeaderNm8 = strData(8)
             .mstrHeaderNm9 = strData(9)
-            .mstrHeaderNm10 = strData(C_得意先)
-            .mstrHeaderNm11 = strData(C_担当者)
+            .mstrHeaderNm10 = strData(10)
+            .mstrHeaderNm11 = strData(11)
             .mstrHeaderNm12 = strData(12)
             .mstrHeaderNm13 = strData(13)
-            .mstrHeaderNm14 = strData(C_レポート)
-            .mstrHeaderNm15 = strData(C_レジ)
+            .mstrHeaderNm14 = strData(14)
+            .mstrHeaderNm15 = strData(15)
             .mstrHeaderNm16 = strData(16)
-            .mstrHeaderNm17 = strData(C_F設定)
+            .mstrHeaderNm17 = strData(17)
             .mstrHeaderNm18 = strData(18)
             .mstrHeaderNm19 = strData(19)
             .mstrHeaderNm20 = strData(20)
@@ -713,16 +711,14 @@ Public Class mFrmMT2622
             .mblnchkNm1Flag = strData(7)  'チェックボックス名1表示フラグ
             .mintchkNm1_X = strData(8)  'チェックボックス名1Ｘライン   
             .mintchkNm1_Y = strData(9)  'チェックボックス名1Ｙライン   
-            ' C_得意先, C_担当者, C_レポート, C_レジ and C_F設定 serve only as field indices 10, 11, 14, 15 and
-            ' 17. Renumbering them would misread the check box layout.
-            .mstrchkNm1 = strData(C_得意先) 'チェックボックス名1        
-            .mblnchkNm2Flag = strData(C_担当者)  'チェックボックス名2表示フラグ
+            .mstrchkNm1 = strData(10) 'チェックボックス名1        
+            .mblnchkNm2Flag = strData(11)  'チェックボックス名2表示フラグ
             .mintchkNm2_X = strData(12)  'チェックボックス名2Ｘライン   
             .mintchkNm2_Y = strData(13)  'チェックボックス名2Ｙライン   
-            .mstrchkNm2 = strData(C_レポート) 'チェックボックス名2        
-            .mblnchkNm3Flag = strData(C_レジ)  'チェックボックス名3表示フラグ
+            .mstrchkNm2 = strData(14) 'チェックボックス名2        
+            .mblnchkNm3Flag = strData(15)  'チェックボックス名3表示フラグ
             .mintchkNm3_X = strData(16)  'チェックボックス名3Ｘライン   
-            .mintchkNm3_Y = strData(C_F設定)  'チェックボックス名3Ｙライン   
+            .mintchkNm3_Y = strData(17)  'チェックボックス名3Ｙライン   
             .mstrchkNm3 = strData(18) 'チェックボックス名3        
             .mblnchkNm4Flag = strData(19)  'チェックボックス名4表示フラグ
             .mintchkNm4_X = strData(20)  'チェックボックス名4Ｘライン   
@@ -752,16 +748,14 @@ Public Class mFrmMT2622
             .mblnchkNm1Flag = strData(7)  'ラジオボタン名1表示フラグ
             .mintchkNm1_X = strData(8)  'ラジオボタン名1Ｘライン   
             .mintchkNm1_Y = strData(9)  'ラジオボタン名1Ｙライン   
-            ' The same constant-as-index use as in the check box parser applies. Fields 10, 11,
-            ' 14, 15 and 17 come from C_得意先, C_担当者, C_レポート, C_レジ and C_F設定.
-            .mstrchkNm1 = strData(C_得意先) 'ラジオボタン名1        
-            .mblnchkNm2Flag = strData(C_担当者)  'ラジオボタン名2表示フラグ
+            .mstrchkNm1 = strData(10) 'ラジオボタン名1        
+            .mblnchkNm2Flag = strData(11)  'ラジオボタン名2表示フラグ
             .mintchkNm2_X = strData(12)  'ラジオボタン名2Ｘライン   
             .mintchkNm2_Y = strData(13)  'ラジオボタン名2Ｙライン   
-            .mstrchkNm2 = strData(C_レポート) 'ラジオボタン名2        
-            .mblnchkNm3Flag = strData(C_レジ)  'ラジオボタン名3表示フラグ
+            .mstrchkNm2 = strData(14) 'ラジオボタン名2        
+            .mblnchkNm3Flag = strData(15)  'ラジオボタン名3表示フラグ
             .mintchkNm3_X = strData(16)  'ラジオボタン名3Ｘライン   
-            .mintchkNm3_Y = strData(C_F設定)  'ラジオボタン名3Ｙライン   
+            .mintchkNm3_Y = strData(17)  'ラジオボタン名3Ｙライン   
             .mstrchkNm3 = strData(18) 'ラジオボタン名3        
             .mblnchkNm4Flag = strData(19)  'ラジオボタン名4表示フラグ
             .mintchkNm4_X = strData(20)  'ラジオボタン名4Ｘライン   
@@ -793,16 +787,14 @@ Public Class mFrmMT2622
             .mintTabStop = strData(7)  'タブストップ      
             .mintHome = strData(8) 'ホーム　　　     
             .mintOrder = strData(9)  'オーダー　　     
-            ' C_得意先, C_担当者, C_レポート, C_レジ and C_F設定 act as indices 10, 11, 14, 15 and 17 into the
-            ' split definition. They do not refer to the items of the same name.
-            .mintNoteFlag = strData(C_得意先)  '注意書き表示フラグ
-            .mstrNoteContents = strData(C_担当者) '注意書き          
+            .mintNoteFlag = strData(10)  '注意書き表示フラグ
+            .mstrNoteContents = strData(11) '注意書き          
             .mintToTxtFlag = strData(12)  'テキスト表示    
             .mlngInitFrom = strData(13) 'Fromデフォルト値   
-            .mlngInitTo = strData(C_レポート) 'Toデフォルト値     
-            .mintNnsMaxByte = strData(C_レジ)  'バイト数        
+            .mlngInitTo = strData(14) 'Toデフォルト値     
+            .mintNnsMaxByte = strData(15)  'バイト数        
             .mintCopyFlag = strData(16)  'コピーフラグ（項目保持）
-            .mstrMemo1 = strData(C_F設定) 'メモ１            
+            .mstrMemo1 = strData(17) 'メモ１            
             .mstrMemo2 = strData(18)  'メモ２            
 
         End With
@@ -1257,19 +1249,19 @@ Public Class mFrmMT2622
                     frmD = Nothing
                     .CntFP.cntsubFP_Disp(1)
 
-                Case Is = 1
+                Case Is = C_F終了
                     '終了
                     glngIni担当者 = .glngIni担当者
                     .Close()
                     Me.Close()
-                Case Is = 5
+                Case Is = C_F印刷
                     '表示
                     subScreenImage_Get()
                     gintPrintType = C_M表示
                     gFrmプリント.ShowDialog()
                     gFrmプリント.Dispose()
                     gFrmプリント = Nothing
-                Case Is = 6
+                Case Is = C_F即印刷
                     '即時印刷
                     With gobjCommDB
                         If .FncGET_MSG(24, 24) = True Then
@@ -1292,7 +1284,7 @@ Public Class mFrmMT2622
                     End With
                     gFrmグラフ.CntFP.cntsubFP_Disp(5)
                     gFrmグラフ.CntFP.Refresh()
-                Case Is = 7
+                Case Is = C_FＰＤＦ
                     subScreenImage_Get()
                     ' The print form opens only when subPDFFile_Out returns 1, a chosen file name.
                     intPDFResult = subPDFFile_Out()
@@ -1325,7 +1317,7 @@ Public Class mFrmMT2622
             ' An input error flagged by the range form shows a status message and refuses the run.
             If .mblnERR_On = True Then
                 With gobjCommDB
-                    If .FncGET_MSG(C_F設定, C_F設定) Then
+                    If .FncGET_MSG(17, 17) Then
                         gFrmプリント範囲.CntFP.mcntFPstrMsg = .mstrMsg_1
                     End If
                 End With
@@ -1370,7 +1362,7 @@ Public Class mFrmMT2622
             .gParaヒント(4).strHinto = " /*+ INDEX(urtzm urtzm_idx_1) */ "
 
             '固定項目
-            If gudt項目Data(1).mintFlag = 1 Then
+            If gudt項目Data(C_店舗).mintFlag = 1 Then
                 If gintIni処理店舗 = 99999 Then
                     ' Only store number 99999 lets the user pick a store range. Any other
                     ' configured store is forced as a single-store filter. The range 0 to 99999 or
@@ -1392,7 +1384,7 @@ Public Class mFrmMT2622
             ' The date range (slot 1) is always filtered. Its From and To are set in subﾃﾞｰﾀ取得.
             .gPara基本(1).blnWhereFlag = True
 
-            If gudt項目Data(4).mintFlag = 1 Then
+            If gudt項目Data(C_大分).mintFlag = 1 Then
                 ' From 0 with To at or above the field maximum is treated as "all", so no WHERE
                 ' condition is set. CLng throws if either box holds blank or non-numeric text.
                 If CLng(gFrmプリント範囲.txt大分類From.Text) = 0 And CLng(gFrmプリント範囲.txt大分類To.Text) >= 9999 Then
@@ -1404,7 +1396,7 @@ Public Class mFrmMT2622
                 End If
             End If
 
-            If gudt項目Data(5).mintFlag = 1 Then
+            If gudt項目Data(C_分類).mintFlag = 1 Then
                 If CLng(gFrmプリント範囲.txt分類From.Text) = 0 And CLng(gFrmプリント範囲.txt分類To.Text) >= 9999 Then
 
                 Else
@@ -1414,7 +1406,7 @@ Public Class mFrmMT2622
                 End If
             End If
 
-            If gudt項目Data(6).mintFlag = 1 Then
+            If gudt項目Data(C_部門).mintFlag = 1 Then
                 If CLng(gFrmプリント範囲.txt部門From.Text) = 0 And CLng(gFrmプリント範囲.txt部門To.Text) >= 9999 Then
 
                 Else
@@ -1424,7 +1416,7 @@ Public Class mFrmMT2622
                 End If
             End If
 
-            If gudt項目Data(7).mintFlag = 1 Then
+            If gudt項目Data(C_仕入先).mintFlag = 1 Then
 
                 If CLng(gFrmプリント範囲.txt仕入先From.Text) = 0 And CLng(gFrmプリント範囲.txt仕入先To.Text) >= 999999 Then
 
@@ -1435,7 +1427,7 @@ Public Class mFrmMT2622
                 End If
             End If
 
-            If gudt項目Data(8).mintFlag = 1 Then
+            If gudt項目Data(C_メーカー).mintFlag = 1 Then
                 If CLng(gFrmプリント範囲.txtメーカーFrom.Text) = 0 And CLng(gFrmプリント範囲.txtメーカーTo.Text) >= 999999999 Then
 
                 Else
@@ -1446,8 +1438,8 @@ Public Class mFrmMT2622
             End If
 
             'クラス
-            If gudt項目Data(12).mintFlag = 1 Then
-                ' Class item 12 filters slot 9.
+            If gudt項目Data(C_クラス).mintFlag = 1 Then
+                ' Class item C_クラス filters slot 9.
                 If CLng(gFrmプリント範囲.txtクラスFrom.Text) = 0 And CLng(gFrmプリント範囲.txtクラスTo.Text) >= 9999 Then
 
                 Else
@@ -1457,15 +1449,15 @@ Public Class mFrmMT2622
                 End If
             End If
 
-            If gudt項目Data(9).mintFlag = 1 Then
+            If gudt項目Data(C_商品).mintFlag = 1 Then
                 If CLng(gFrmプリント範囲.txt商品From.Text) = 0 And CLng(gFrmプリント範囲.txt商品To.Text) >= 9999999999999 Then
 
                 Else
-                    ' gPara基本 slot numbers do not follow gudt項目Data numbers. Product item 9
-                    ' filters slot C_得意先 (10).
-                    .gPara基本(C_得意先).blnWhereFlag = True
-                    .gPara基本(C_得意先).lngFrom = CLng(gFrmプリント範囲.txt商品From.Text)
-                    .gPara基本(C_得意先).lngTo = CLng(gFrmプリント範囲.txt商品To.Text)
+                    ' gPara基本 slot numbers do not follow gudt項目Data numbers. Product item C_商品
+                    ' filters slot 10.
+                    .gPara基本(10).blnWhereFlag = True
+                    .gPara基本(10).lngFrom = CLng(gFrmプリント範囲.txt商品From.Text)
+                    .gPara基本(10).lngTo = CLng(gFrmプリント範囲.txt商品To.Text)
                 End If
             End If
 
@@ -1490,14 +1482,14 @@ Public Class mFrmMT2622
                 End If
             End If
 
-            If gudt項目Data(13).mintFlag = 1 Then
+            If gudt項目Data(C_委託).mintFlag = 1 Then
 
                 ' Here the filter is skipped only when To equals 999999999 exactly, not when it is
                 ' greater.
                 If CLng(gFrmプリント範囲.txt委託From.Text) = 0 And CLng(gFrmプリント範囲.txt委託To.Text) = 999999999 Then
 
                 Else
-                    ' Consignment item 13 filters slot 19.
+                    ' Consignment item C_委託 filters slot 19.
                     .gPara基本(19).blnWhereFlag = True
                     .gPara基本(19).lngFrom = CLng(gFrmプリント範囲.txt委託From.Text)
                     .gPara基本(19).lngTo = CLng(gFrmプリント範囲.txt委託To.Text)
@@ -1509,10 +1501,10 @@ Public Class mFrmMT2622
                 If CLng(gFrmプリント範囲.txtレポートFrom.Text) = 0 And CLng(gFrmプリント範囲.txtレポートTo.Text) >= 9999 Then
 
                 Else
-                    ' Report item C_レポート filters slot C_レジ (15).
-                    .gPara基本(C_レジ).blnWhereFlag = True
-                    .gPara基本(C_レジ).lngFrom = CLng(gFrmプリント範囲.txtレポートFrom.Text)
-                    .gPara基本(C_レジ).lngTo = CLng(gFrmプリント範囲.txtレポートTo.Text)
+                    ' Report item C_レポート filters slot 15.
+                    .gPara基本(15).blnWhereFlag = True
+                    .gPara基本(15).lngFrom = CLng(gFrmプリント範囲.txtレポートFrom.Text)
+                    .gPara基本(15).lngTo = CLng(gFrmプリント範囲.txtレポートTo.Text)
                 End If
             End If
 
