@@ -129,10 +129,9 @@ Public Class FrmMT2622_グラフ
     ''' KeyPreview is on, so the form sees function keys before the focused control does.
     ''' </summary>
     Private Sub FrmMT2622_グラフ_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        ' 112 to 123 are Keys.F1 to Keys.F12. Subtracting 111 gives 1 to 12, which matches the C_F
-        ' constants (F1 gives 1, F7 gives 7).
-        If CInt(e.KeyCode) >= 112 And CInt(e.KeyCode) <= 123 Then
-            CntFP.cntFkey_Down_Chk(CInt(e.KeyCode) - 111)
+        ' Keys.F1 to Keys.F12 give 1 to 12, which matches the C_F constants (F1 gives 1, F7 gives 7).
+        If e.KeyCode >= Keys.F1 And e.KeyCode <= Keys.F12 Then
+            CntFP.cntFkey_Down_Chk(e.KeyCode - Keys.F1 + 1)
         End If
     End Sub
 
@@ -193,10 +192,8 @@ Public Class FrmMT2622_グラフ
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As System.EventArgs) Handles Timer1.Tick
-        Dim Dateobj As Date
-        Dateobj = Now
         ' "F" is the current culture's full date and long time pattern, refreshed every 1000 ms.
-        txtDateTime.Text = Dateobj.ToString("F")
+        txtDateTime.Text = Now.ToString("F")
     End Sub
 
 #Region "TAB CONTROL描画"
@@ -211,9 +208,6 @@ Public Class FrmMT2622_グラフ
         Dim sf As New StringFormat()
         Dim textBrush As Brush
         Dim tabBackBrush As Brush
-
-        Dim r As Rectangle = e.Bounds
-        r = New Rectangle(r.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
 
         sf.Alignment = StringAlignment.Center
         sf.LineAlignment = StringAlignment.Center
@@ -236,7 +230,7 @@ Public Class FrmMT2622_グラフ
         e.Graphics.FillRectangle(tabBackBrush, e.Bounds)
 
         'TABに文字列を描画
-        e.Graphics.DrawString(tabName, e.Font, textBrush, r, sf)
+        e.Graphics.DrawString(tabName, e.Font, textBrush, e.Bounds, sf)
         sf.Dispose()
     End Sub
 #End Region
@@ -251,10 +245,8 @@ Public Class FrmMT2622_グラフ
     ''' </summary>
     Private Sub subグラフ仕入_New()
         'MSChart仕入の設定処理
-        Dim chart As AxMSChart = MSChart2
-
         mintMax_Row = gdtb仕入.Rows.Count
-        chart.ColumnCount = 4
+        MSChart2.ColumnCount = 4
 
         'X軸の初期設定
         mintStart = 0
@@ -271,7 +263,6 @@ Public Class FrmMT2622_グラフ
         btnSort4_2.ForeColor = Color.Black
         btnSort5_2.ForeColor = Color.Black
 
-        chart = Nothing
     End Sub
     ''' <summary>
     ''' Fills MSChart2 with rows mintStart to mintEND of gdtb仕入. Chart rows are 1-based, so y runs
@@ -503,9 +494,8 @@ Public Class FrmMT2622_グラフ
     ''' Same setup as the purchase chart, using MSChart1 and gdtb売上.
     ''' </summary>
     Private Sub subグラフ売上_New()
-        Dim chart As AxMSChart = MSChart1
         mintMax_Row = gdtb売上.Rows.Count
-        chart.ColumnCount = 4
+        MSChart1.ColumnCount = 4
         'X軸の初期設定
         mintStart = 0
         mintEND = mintMax_Row - 1
@@ -519,7 +509,6 @@ Public Class FrmMT2622_グラフ
         btnSort4_1.ForeColor = Color.Black
         btnSort5_1.ForeColor = Color.Black
 
-        chart = Nothing
     End Sub
     ''' <summary>
     ''' Same fill and button rules as the purchase display, using gdtb売上 and mintX_Line_1.
@@ -714,9 +703,8 @@ Public Class FrmMT2622_グラフ
     ''' </summary>
     Private Sub subグラフ粗利_New()
         'MSChart粗利の設定処理
-        Dim chart As AxMSChart = MSChart3
         mintMax_Row = gdtb粗利.Rows.Count
-        chart.ColumnCount = 4
+        MSChart3.ColumnCount = 4
 
         'X軸の初期設定
         mintStart = 0
@@ -730,7 +718,6 @@ Public Class FrmMT2622_グラフ
         btnSort4_3.ForeColor = Color.Black
         btnSort5_3.ForeColor = Color.Black
 
-        chart = Nothing
     End Sub
     ''' <summary>
     ''' Same fill and button rules as the purchase display, using gdtb粗利 and mintX_Line_3.
@@ -927,9 +914,8 @@ Public Class FrmMT2622_グラフ
     ''' </summary>
     Private Sub subグラフ粗利率_New()
         'MSChart粗利率の設定処理
-        Dim chart As AxMSChart = MSChart4
         mintMax_Row = gdtb粗利率.Rows.Count
-        chart.ColumnCount = 4
+        MSChart4.ColumnCount = 4
 
         'X軸の初期設定
         mintStart = 0
@@ -943,7 +929,6 @@ Public Class FrmMT2622_グラフ
         btnSort4_4.ForeColor = Color.Black
         btnSort5_4.ForeColor = Color.Black
 
-        chart = Nothing
     End Sub
     ''' <summary>
     ''' Same fill and button rules as the purchase display, using gdtb粗利率 and mintX_Line_4. Rates
