@@ -327,7 +327,7 @@ Public Class FrmMT2622_グラフ
 
     Private Sub btnSort1_2_Click(sender As Object, e As EventArgs) Handles btnSort1_2.Click
         Dim strSort As String = "TENPOCD"
-        sub金額順_Sort(strSort)
+        sub仕入_Sort(strSort)
         subグラフ仕入表示()
         btnSort1_2.ForeColor = Color.Red
         btnSort2_2.ForeColor = Color.Black
@@ -339,7 +339,7 @@ Public Class FrmMT2622_グラフ
     Private Sub btnSort2_2_Click(sender As Object, e As EventArgs) Handles btnSort2_2.Click
         ' Every sort key ends with TENPOCD, so stores with equal values keep store-code order.
         Dim strSort As String = "DATA DESC , TENPOCD"
-        sub金額順_Sort(strSort)
+        sub仕入_Sort(strSort)
         subグラフ仕入表示()
         btnSort1_2.ForeColor = Color.Black
         btnSort2_2.ForeColor = Color.Red
@@ -349,7 +349,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort3_2_Click(sender As Object, e As EventArgs) Handles btnSort3_2.Click
         Dim strSort As String = "DATA  , TENPOCD"
-        sub金額順_Sort(strSort)
+        sub仕入_Sort(strSort)
         subグラフ仕入表示()
         btnSort1_2.ForeColor = Color.Black
         btnSort2_2.ForeColor = Color.Black
@@ -360,7 +360,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort4_2_Click(sender As Object, e As EventArgs) Handles btnSort4_2.Click
         Dim strSort As String = "RITU DESC , TENPOCD"
-        sub金額順_Sort(strSort)
+        sub仕入_Sort(strSort)
         subグラフ仕入表示()
         btnSort1_2.ForeColor = Color.Black
         btnSort2_2.ForeColor = Color.Black
@@ -371,7 +371,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort5_2_Click(sender As Object, e As EventArgs) Handles btnSort5_2.Click
         Dim strSort As String = "RITU , TENPOCD"
-        sub金額順_Sort(strSort)
+        sub仕入_Sort(strSort)
         subグラフ仕入表示()
         btnSort1_2.ForeColor = Color.Black
         btnSort2_2.ForeColor = Color.Black
@@ -384,7 +384,7 @@ Public Class FrmMT2622_グラフ
     ''' Rebuilds gdtb仕入 in the requested order. The current window's start is kept, so the same
     ''' positions show the newly sorted stores.
     ''' </summary>
-    Private Sub sub金額順_Sort(ByVal strSort As String)
+    Private Sub sub仕入_Sort(ByVal strSort As String)
         Dim dtTempView As System.Data.DataView = gdtb仕入.DefaultView
         Dim dtTemp As DataTable = gdtb仕入.Clone
         With dtTempView
@@ -566,7 +566,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort1_1_Click(sender As Object, e As EventArgs) Handles btnSort1_1.Click
         Dim strSort As String = "TENPOCD"
-        sub数量順_Sort(strSort)
+        sub売上_Sort(strSort)
         subグラフ売上表示()
         btnSort1_1.ForeColor = Color.Red
         btnSort2_1.ForeColor = Color.Black
@@ -577,7 +577,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort2_1_Click(sender As Object, e As EventArgs) Handles btnSort2_1.Click
         Dim strSort As String = "DATA DESC , TENPOCD"
-        sub数量順_Sort(strSort)
+        sub売上_Sort(strSort)
         subグラフ売上表示()
         btnSort1_1.ForeColor = Color.Black
         btnSort2_1.ForeColor = Color.Red
@@ -587,7 +587,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort3_1_Click(sender As Object, e As EventArgs) Handles btnSort3_1.Click
         Dim strSort As String = "DATA  , TENPOCD"
-        sub数量順_Sort(strSort)
+        sub売上_Sort(strSort)
         subグラフ売上表示()
         btnSort1_1.ForeColor = Color.Black
         btnSort2_1.ForeColor = Color.Black
@@ -598,7 +598,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort4_1_Click(sender As Object, e As EventArgs) Handles btnSort4_1.Click
         Dim strSort As String = "RITU DESC , TENPOCD"
-        sub数量順_Sort(strSort)
+        sub売上_Sort(strSort)
         subグラフ売上表示()
         btnSort1_1.ForeColor = Color.Black
         btnSort2_1.ForeColor = Color.Black
@@ -609,7 +609,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort5_1_Click(sender As Object, e As EventArgs) Handles btnSort5_1.Click
         Dim strSort As String = "RITU , TENPOCD"
-        sub数量順_Sort(strSort)
+        sub売上_Sort(strSort)
         subグラフ売上表示()
         btnSort1_1.ForeColor = Color.Black
         btnSort2_1.ForeColor = Color.Black
@@ -621,7 +621,7 @@ Public Class FrmMT2622_グラフ
     ''' <summary>
     ''' Same clone, import, clear and window steps as the purchase sort, but it replaces gdtb売上.
     ''' </summary>
-    Private Sub sub数量順_Sort(ByVal strSort As String)
+    Private Sub sub売上_Sort(ByVal strSort As String)
         Dim dtTempView As System.Data.DataView = gdtb売上.DefaultView
         Dim dtTemp As DataTable = gdtb売上.Clone
         With dtTempView
@@ -775,7 +775,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort1_3_Click(sender As Object, e As EventArgs) Handles btnSort1_3.Click
         Dim strSort As String = "TENPOCD"
-        sub粗利額順_Sort(strSort)
+        sub粗利_Sort(strSort)
         subグラフ粗利表示()
         btnSort1_3.ForeColor = Color.Red
         btnSort2_3.ForeColor = Color.Black
@@ -786,7 +786,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort2_3_Click(sender As Object, e As EventArgs) Handles btnSort2_3.Click
         Dim strSort As String = "DATA DESC , TENPOCD"
-        sub粗利額順_Sort(strSort)
+        sub粗利_Sort(strSort)
         subグラフ粗利表示()
         btnSort1_3.ForeColor = Color.Black
         btnSort2_3.ForeColor = Color.Red
@@ -797,7 +797,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort3_3_Click(sender As Object, e As EventArgs) Handles btnSort3_3.Click
         Dim strSort As String = "DATA  , TENPOCD"
-        sub粗利額順_Sort(strSort)
+        sub粗利_Sort(strSort)
         subグラフ粗利表示()
         btnSort1_3.ForeColor = Color.Black
         btnSort2_3.ForeColor = Color.Black
@@ -808,7 +808,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort4_3_Click(sender As Object, e As EventArgs) Handles btnSort4_3.Click
         Dim strSort As String = "RITU DESC , TENPOCD"
-        sub粗利額順_Sort(strSort)
+        sub粗利_Sort(strSort)
         subグラフ粗利表示()
         btnSort1_3.ForeColor = Color.Black
         btnSort2_3.ForeColor = Color.Black
@@ -819,7 +819,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort5_3_Click(sender As Object, e As EventArgs) Handles btnSort5_3.Click
         Dim strSort As String = "RITU , TENPOCD"
-        sub粗利額順_Sort(strSort)
+        sub粗利_Sort(strSort)
         subグラフ粗利表示()
         btnSort1_3.ForeColor = Color.Black
         btnSort2_3.ForeColor = Color.Black
@@ -831,7 +831,7 @@ Public Class FrmMT2622_グラフ
     ''' <summary>
     ''' Same clone, import, clear and window steps as the purchase sort, but it replaces gdtb粗利.
     ''' </summary>
-    Private Sub sub粗利額順_Sort(ByVal strSort As String)
+    Private Sub sub粗利_Sort(ByVal strSort As String)
         Dim dtTempView As System.Data.DataView = gdtb粗利.DefaultView
         Dim dtTemp As DataTable = gdtb粗利.Clone
         With dtTempView
@@ -987,7 +987,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort1_4_Click(sender As Object, e As EventArgs) Handles btnSort1_4.Click
         Dim strSort As String = "TENPOCD"
-        sub粗利率順_Sort(strSort)
+        sub粗利率_Sort(strSort)
         subグラフ粗利率表示()
         btnSort1_4.ForeColor = Color.Red
         btnSort2_4.ForeColor = Color.Black
@@ -998,7 +998,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort2_4_Click(sender As Object, e As EventArgs) Handles btnSort2_4.Click
         Dim strSort As String = "DATA DESC , TENPOCD"
-        sub粗利率順_Sort(strSort)
+        sub粗利率_Sort(strSort)
         subグラフ粗利率表示()
         btnSort1_4.ForeColor = Color.Black
         btnSort2_4.ForeColor = Color.Red
@@ -1009,7 +1009,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort3_4_Click(sender As Object, e As EventArgs) Handles btnSort3_4.Click
         Dim strSort As String = "DATA  , TENPOCD"
-        sub粗利率順_Sort(strSort)
+        sub粗利率_Sort(strSort)
         subグラフ粗利率表示()
         btnSort1_4.ForeColor = Color.Black
         btnSort2_4.ForeColor = Color.Black
@@ -1020,7 +1020,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort4_4_Click(sender As Object, e As EventArgs) Handles btnSort4_4.Click
         Dim strSort As String = "RITU DESC , TENPOCD"
-        sub粗利率順_Sort(strSort)
+        sub粗利率_Sort(strSort)
         subグラフ粗利率表示()
         btnSort1_4.ForeColor = Color.Black
         btnSort2_4.ForeColor = Color.Black
@@ -1031,7 +1031,7 @@ Public Class FrmMT2622_グラフ
     End Sub
     Private Sub btnSort5_4_Click(sender As Object, e As EventArgs) Handles btnSort5_4.Click
         Dim strSort As String = "RITU , TENPOCD"
-        sub粗利率順_Sort(strSort)
+        sub粗利率_Sort(strSort)
         subグラフ粗利率表示()
         btnSort1_4.ForeColor = Color.Black
         btnSort2_4.ForeColor = Color.Black
@@ -1043,7 +1043,7 @@ Public Class FrmMT2622_グラフ
     ''' <summary>
     ''' Same clone, import, clear and window steps as the purchase sort, but it replaces gdtb粗利率.
     ''' </summary>
-    Private Sub sub粗利率順_Sort(ByVal strSort As String)
+    Private Sub sub粗利率_Sort(ByVal strSort As String)
         Dim dtTempView As System.Data.DataView = gdtb粗利率.DefaultView
         Dim dtTemp As DataTable = gdtb粗利率.Clone
         With dtTempView

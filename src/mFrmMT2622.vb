@@ -907,10 +907,10 @@ Public Class mFrmMT2622
     ''' </summary>
     Private Sub subdtbData_To_dtbMain_Syori(ByVal intType As Integer)
         Dim i As Integer
-        Dim mintMax As Integer
+        Dim intMax As Integer
         With gFrm集計明細
-            mintMax = .gudtOutTable_1.Rows.Count
-            For i = 0 To (mintMax - 1)
+            intMax = .gudtOutTable_1.Rows.Count
+            For i = 0 To (intMax - 1)
                 subRowData_Syori(intType, .gudtOutTable_1.Rows(i))
             Next
         End With
@@ -1028,10 +1028,10 @@ Public Class mFrmMT2622
     End Sub
     Private Sub subデータグラフ分配()
         Dim i As Integer
-        Dim mintMax As Integer
+        Dim intMax As Integer
 
-        mintMax = gdtbMain.Rows.Count
-        For i = 0 To (mintMax - 1)
+        intMax = gdtbMain.Rows.Count
+        For i = 0 To (intMax - 1)
             subRow_data_Syori(gdtbMain.Rows(i))
         Next
     End Sub
@@ -1231,7 +1231,7 @@ Public Class mFrmMT2622
 
         ' A new print form is created on every event but shown only by the preview, print and PDF
         ' branches, which dispose it once it closes.
-        Dim gFrmプリント As New mFrmRptPrint
+        Dim frmプリント As New mFrmRptPrint
         Dim intPDFResult As Integer
         With gFrmプリント範囲
             .CntFP.mcntFPintPbar(1) = 0
@@ -1258,9 +1258,9 @@ Public Class mFrmMT2622
                     '表示
                     subScreenImage_Get()
                     gintPrintType = C_M表示
-                    gFrmプリント.ShowDialog()
-                    gFrmプリント.Dispose()
-                    gFrmプリント = Nothing
+                    frmプリント.ShowDialog()
+                    frmプリント.Dispose()
+                    frmプリント = Nothing
                 Case Is = C_F即印刷
                     '即時印刷
                     With gobjCommDB
@@ -1274,9 +1274,9 @@ Public Class mFrmMT2622
                     ' the graph window.
                     subScreenImage_Get()
                     gintPrintType = C_M即時印字
-                    gFrmプリント.ShowDialog()
-                    gFrmプリント.Dispose()
-                    gFrmプリント = Nothing
+                    frmプリント.ShowDialog()
+                    frmプリント.Dispose()
+                    frmプリント = Nothing
                     With gobjCommDB
                         If .FncGET_MSG(25, 25) = True Then
                             gFrmグラフ.CntFP.mcntFPstrMsg = .mstrMsg_1
@@ -1290,9 +1290,9 @@ Public Class mFrmMT2622
                     intPDFResult = subPDFFile_Out()
                     If intPDFResult = 1 Then
                         gintPrintType = C_MPDF
-                        gFrmプリント.ShowDialog()
-                        gFrmプリント.Dispose()
-                        gFrmプリント = Nothing
+                        frmプリント.ShowDialog()
+                        frmプリント.Dispose()
+                        frmプリント = Nothing
                     Else
                     End If
                 Case Is = C_F実行
